@@ -41,11 +41,11 @@ Public Class ResultsTests
 
     <Fact>
     Public Sub LooksUpByKeyInAnyCaseOrByPosition()
-        Dim meeting = AddResult("Meeting", "Meeting")
-        Dim lunch = AddResult("Lunch")
-        Assert.Same(meeting, results.Item("MEETING"))
-        Assert.Same(lunch, results.Item(2))
-        Assert.Contains("Results.Item_Access: key 2 accessd", log.ToString())
+        Dim meeting = AddResult("Meeting")
+        Dim lunch = AddResult("Lunch", "Lunch")
+        Assert.Same(lunch, results.Item("LUNCH"))
+        Assert.Same(meeting, results.Item(1))
+        Assert.Contains("Results.Item_Access: key 1 accessd", log.ToString())
         Assert.Throws(Of ArgumentException)(Function() results.Item("Dinner"))
     End Sub
 
@@ -61,14 +61,15 @@ Public Class ResultsTests
 
     <Fact>
     Public Sub RemovesByKeyOrPositionAndLaterResultsMoveDown()
-        AddResult("a", "a")
-        AddResult("b")
+        Dim first = AddResult("a")
+        AddResult("b", "b")
         Dim last = AddResult("c")
-        results.Remove("A")
-        results.Remove(1)
+        results.Remove("B")
+        Assert.Same(last, results.Item(2))
+        results.Remove(2)
         Assert.Equal(1, results.Count)
-        Assert.Same(last, results.Item(1))
-        Assert.Contains("Results.Item_Deletion: key 1 removed", log.ToString())
+        Assert.Same(first, results.Item(1))
+        Assert.Contains("Results.Item_Deletion: key 2 removed", log.ToString())
     End Sub
 
     <Fact>
