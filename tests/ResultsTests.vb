@@ -1,6 +1,3 @@
-''' <summary>
-''' Reaches Results only through IConnectorResults, as the calendar program does.
-''' </summary>
 Public Class ResultsTests
     Implements IDisposable
 
